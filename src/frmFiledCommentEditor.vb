@@ -46,13 +46,14 @@ Public Class frmFiledCommentEditor
             DataGridView1.DataSource = Nothing
             Dim dtDatas As System.Data.DataTable = f_objOdbcConnector.gfnc_objDataTable(mfnc_sqlGetFields)
 
+            DataGridView1.AllowUserToAddRows = False
             DataGridView1.DataSource = dtDatas
 
-            DataGridView1.AllowUserToAddRows = False
             DataGridView1.AllowUserToDeleteRows = False
             DataGridView1.AlternatingRowsDefaultCellStyle.BackColor = Color.LightBlue
             DataGridView1.DefaultCellStyle.Font = New Font("ＭＳ ゴシック", 10, FontStyle.Regular)
             DataGridView1.MultiSelect = False
+            DataGridView1.AutoResizeColumns()
 
             ' Column order follows the SELECT list: No, name and type stay read-only, and only the
             ' comment in column 3 can be edited.
