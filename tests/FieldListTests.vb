@@ -15,7 +15,7 @@ Public Class FieldListTests
             Assert.Equal({"1 NAME VARCHAR2(10) 名前", "2 FLAG CHAR(1) ", "3 PRICE NUMBER(7.2) ", "4 BORN DATE "},
                          grid.Rows.Cast(Of DataGridViewRow)().Select(Function(r) String.Join(" ", r.Cells.Cast(Of DataGridViewCell)().Select(Function(c) c.Value))))
 
-            EditCell(grid, 2, 3, "it's the price")
+            Assert.Empty(ModalsDuring(Sub() EditCell(grid, 2, 3, "it's the price")))
         End Using
 
         f_strTableComment = ""

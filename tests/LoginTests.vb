@@ -13,7 +13,7 @@ Public Class LoginTests
         f_objRegistry.gfnc_blnSetRegistry(Global.ZenvaVex.My.MyProject.Application.Info.Title, "DBN", "", False)
         Dim login = FilledLogin("demo")
 
-        login.cmdLogin.PerformClick()
+        Assert.Empty(ModalsDuring(AddressOf login.cmdLogin.PerformClick))
 
         Assert.True(login.IsDisposed)
         Dim list = Application.OpenForms.OfType(Of frmTableCommentEditor)().Single()
@@ -28,9 +28,7 @@ Public Class LoginTests
     <Fact>
     Public Sub WrongPasswordKeepsLoginWithMessageAndCancelClosesIt()
         Dim login = FilledLogin("wrong")
-        Dim messages = WhenModal()
-
-        login.cmdLogin.PerformClick()
+        Dim messages = ModalsDuring(AddressOf login.cmdLogin.PerformClick)
 
         Assert.Equal({"Comment Editor for Oracle"}, messages)
         Assert.True(login.Visible)

@@ -16,16 +16,16 @@ Public Class TableListTests
             Assert.Equal("品目", CommentOf(list, "ZV_ITEMS"))
             Assert.Equal("", CommentOf(list, "ZV_PLAIN"))
 
-            EditCell(list.DataGridView1, RowOf(list.DataGridView1, 0, "ZV_PLAIN"), 1, "Bob's list")
+            Assert.Empty(ModalsDuring(Sub() EditCell(list.DataGridView1, RowOf(list.DataGridView1, 0, "ZV_PLAIN"), 1, "Bob's list")))
             Using reread = Shown(New frmTableCommentEditor)
                 Assert.Equal("Bob's list", CommentOf(reread, "ZV_PLAIN"))
             End Using
 
             Dim status As String = Nothing
-            Dim opened = WhenModal(Sub(f) status = DirectCast(f, frmFiledCommentEditor).lblTableName.Text)
             Dim row = RowOf(list.DataGridView1, 0, "ZV_ITEMS")
             list.DataGridView1.CurrentCell = list.DataGridView1.Rows(row).Cells(0)
-            Raise(list.DataGridView1, "OnCellDoubleClick", New DataGridViewCellEventArgs(0, row))
+            Dim opened = ModalsDuring(Sub() Raise(list.DataGridView1, "OnCellDoubleClick", New DataGridViewCellEventArgs(0, row)),
+                                      Sub(f) status = DirectCast(f, frmFiledCommentEditor).lblTableName.Text)
 
             Assert.Equal({"フィールド一覧"}, opened)
             Assert.Equal("ZV_ITEMS", f_strTableName)
@@ -38,9 +38,7 @@ Public Class TableListTests
     Public Sub FailedSaveShowsMessage()
         Using list = Shown(New frmTableCommentEditor)
             Ddl("DROP TABLE zv_plain")
-            Dim messages = WhenModal()
-
-            EditCell(list.DataGridView1, RowOf(list.DataGridView1, 0, "ZV_PLAIN"), 1, "gone")
+            Dim messages = ModalsDuring(Sub() EditCell(list.DataGridView1, RowOf(list.DataGridView1, 0, "ZV_PLAIN"), 1, "gone"))
 
             Assert.Equal({"Comment Editor for Oracle"}, messages)
         End Using

@@ -26,22 +26,23 @@ Module TestSupport
     End Sub
 
     ''' <summary>
-    ''' Closes the next modal window (a MsgBox, or a form shown with ShowDialog) once it is up,
-    ''' after handing it to inspect; the returned list gets its caption.
+    ''' Runs action and closes every modal window (a MsgBox, or a form shown with ShowDialog) that
+    ''' comes up meanwhile, after handing it to inspect; returns their captions.
     ''' </summary>
-    Public Function WhenModal(Optional inspect As Action(Of Form) = Nothing) As List(Of String)
+    Public Function ModalsDuring(action As Action, Optional inspect As Action(Of Form) = Nothing) As List(Of String)
         Dim captions As New List(Of String)
-        Dim timer As New Timer With {.Interval = 100}
-        AddHandler timer.Tick,
-            Sub()
-                Dim modal = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(f) f.Modal)
-                If modal Is Nothing Then Return
-                timer.Stop()
-                captions.Add(modal.Text)
-                If inspect IsNot Nothing Then inspect(modal)
-                modal.Close()
-            End Sub
-        timer.Start()
+        Using timer As New Timer With {.Interval = 100}
+            AddHandler timer.Tick,
+                Sub()
+                    Dim modal = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(f) f.Modal)
+                    If modal Is Nothing Then Return
+                    captions.Add(modal.Text)
+                    If inspect IsNot Nothing Then inspect(modal)
+                    modal.Close()
+                End Sub
+            timer.Start()
+            action()
+        End Using
         Return captions
     End Function
 
