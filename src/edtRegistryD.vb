@@ -4,7 +4,7 @@
 ''' </summary>
 Public Class edtRegistryD
 
-    Private Function mfnc_objKeyName(ByVal blnMachine As Boolean, ByVal strApplication As String) As String
+    Private Function mfnc_strKeyName(ByVal blnMachine As Boolean, ByVal strApplication As String) As String
         If blnMachine Then
             Return Registry.LocalMachine.Name & "\Software\" & strApplication
         End If
@@ -15,12 +15,12 @@ Public Class edtRegistryD
     ''' The saved value, or "" when none is saved.
     ''' </summary>
     Public Function gfnc_strRegistry(ByVal strApplication As String, ByVal strName As String, ByVal blnMachine As Boolean) As String
-        Return CStr(If(Registry.GetValue(mfnc_objKeyName(blnMachine, strApplication), strName, ""), ""))
+        Return CStr(If(Registry.GetValue(mfnc_strKeyName(blnMachine, strApplication), strName, ""), ""))
     End Function
 
     Public Function gfnc_blnSetRegistry(ByVal strApplication As String, ByVal strName As String, ByVal strValue As String, ByVal blnMachine As Boolean) As Boolean
         Try
-            Registry.SetValue(mfnc_objKeyName(blnMachine, strApplication), strName, strValue)
+            Registry.SetValue(mfnc_strKeyName(blnMachine, strApplication), strName, strValue)
             Return True
         Catch ex As Exception
             Return False
