@@ -22,8 +22,8 @@ Public Class frmLogin
         'UID, PWD, DBN from user over-write at strConnectString
         strConnectString = strConnectString.Replace("[UID]", Me.txtUID.Text.Trim)
         ' The password is trimmed like the other fields, so leading and trailing spaces never
-        ' reach the driver.
-        strConnectString = strConnectString.Replace("[PWD]", Me.txtPWD.Text.Trim)
+        ' reach the driver. It goes in braces with any } doubled, so a ; or = stays part of it.
+        strConnectString = strConnectString.Replace("[PWD]", "{" & Me.txtPWD.Text.Trim.Replace("}", "}}") & "}")
         strConnectString = strConnectString.Replace("[DBN]", Me.txtDBN.Text.Trim)
 
         'Tentative connect
