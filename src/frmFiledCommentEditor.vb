@@ -31,7 +31,9 @@ Public Class frmFiledCommentEditor
 
         lblTableName.Text = l_strDisp
 
-        Call mfnc_blnGetTables()
+        If Not mfnc_blnGetTables() Then
+            MsgBox("フィールド一覧の取得に失敗しました。", MsgBoxStyle.Critical, fcst_strProgramName)
+        End If
 
         m_blnLoad = False
 

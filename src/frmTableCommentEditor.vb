@@ -20,7 +20,9 @@ Public Class frmTableCommentEditor
 
         lblConnectString.Text = f_strViewConnectString
 
-        Call mfnc_blnGetTables()
+        If Not mfnc_blnGetTables() Then
+            MsgBox("テーブル一覧の取得に失敗しました。", MsgBoxStyle.Critical, fcst_strProgramName)
+        End If
 
         m_blnLoad = False
 
