@@ -6,7 +6,7 @@ Imports Microsoft.Win32
 Public Class frmFiledCommentEditor
 
     ''' <summary>
-    ''' Comment text captured when a cell is clicked, compared after the edit to decide whether
+    ''' Comment text captured when an edit begins, compared after the edit to decide whether
     ''' anything needs saving.
     ''' </summary>
     Dim m_strBeforeComment As String
@@ -102,7 +102,7 @@ Public Class frmFiledCommentEditor
 
     End Function
 
-    Private Sub DataGridView1_CellClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridView1.CellClick
+    Private Sub DataGridView1_CellBeginEdit(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellCancelEventArgs) Handles DataGridView1.CellBeginEdit
 
         If DataGridView1.CurrentCell.ColumnIndex = 3 Then
             m_strBeforeComment = DataGridView1.Rows(DataGridView1.CurrentCell.RowIndex).Cells(3).Value.ToString

@@ -4,7 +4,7 @@ Option Explicit On
 Public Class frmTableCommentEditor
 
     ''' <summary>
-    ''' Comment text captured when a cell is clicked, compared after the edit to decide whether
+    ''' Comment text captured when an edit begins, compared after the edit to decide whether
     ''' anything needs saving.
     ''' </summary>
     Dim m_strBeforeComment As String
@@ -70,7 +70,7 @@ Public Class frmTableCommentEditor
 
     End Function
 
-    Private Sub DataGridView1_CellClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridView1.CellClick
+    Private Sub DataGridView1_CellBeginEdit(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellCancelEventArgs) Handles DataGridView1.CellBeginEdit
 
         If DataGridView1.CurrentCell.ColumnIndex = 1 Then
             m_strBeforeComment = DataGridView1.Rows(DataGridView1.CurrentCell.RowIndex).Cells(1).Value.ToString
