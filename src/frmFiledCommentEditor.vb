@@ -178,8 +178,8 @@ Public Class frmFiledCommentEditor
         l_strFieldname = DataGridView1.Rows(DataGridView1.CurrentCell.RowIndex).Cells(1).Value.ToString
         l_strComment = DataGridView1.Rows(DataGridView1.CurrentCell.RowIndex).Cells(3).Value.ToString
 
-        ' Builds e.g. COMMENT ON COLUMN EMP.ENAME IS 'Bob''s name'.
-        mfnc_sqlCommentEdit = mfnc_sqlCommentEdit & "COMMENT ON COLUMN " & f_strTableName & "." & l_strFieldname & " IS '" & Replace(l_strComment, "'", "''") & "'"
+        ' Builds e.g. COMMENT ON COLUMN "EMP"."ENAME" IS 'Bob''s name', the names quoted as stored.
+        mfnc_sqlCommentEdit = mfnc_sqlCommentEdit & "COMMENT ON COLUMN """ & f_strTableName & """.""" & l_strFieldname & """ IS '" & Replace(l_strComment, "'", "''") & "'"
 
     End Function
 

@@ -127,8 +127,9 @@ Public Class frmTableCommentEditor
         Dim l_strTableName As String = DataGridView1.Rows(DataGridView1.CurrentCell.RowIndex).Cells(0).Value.ToString
         Dim l_strComment As String = DataGridView1.Rows(DataGridView1.CurrentCell.RowIndex).Cells(1).Value.ToString
 
-        ' DDL takes no bind parameter: the comment goes in as a literal with its quotes doubled.
-        Return "COMMENT ON TABLE " & l_strTableName & " IS '" & Replace(l_strComment, "'", "''") & "'"
+        ' DDL takes no bind parameter: the comment goes in as a literal with its quotes doubled, and
+        ' the name is quoted as stored.
+        Return "COMMENT ON TABLE """ & l_strTableName & """ IS '" & Replace(l_strComment, "'", "''") & "'"
 
     End Function
 

@@ -1,6 +1,6 @@
 -- Stand-in for the Oracle server, which can't be had here: gives PostgreSQL what the program
 -- reads from Oracle, in the schema oracle on the login role's search_path. Everything is computed
--- from PostgreSQL's catalogs for the tables that the connecting role owns, names in upper case.
+-- from PostgreSQL's catalogs for the tables that the connecting role owns, names as stored.
 SET client_min_messages = warning;
 DROP SCHEMA IF EXISTS oracle CASCADE;
 CREATE SCHEMA oracle;
@@ -13,7 +13,7 @@ CREATE FUNCTION oracle.nvl(anycompatible, anycompatible) RETURNS anycompatible
     LANGUAGE sql IMMUTABLE AS 'SELECT COALESCE($1, $2)';
 
 CREATE VIEW oracle.user_tables AS
-SELECT upper(c.relname)::varchar AS table_name, c.oid AS table_oid
+SELECT c.relname::varchar AS table_name, c.oid AS table_oid
 FROM   pg_class c JOIN pg_namespace n ON n.oid = c.relnamespace
 WHERE  c.relkind IN ('r', 'p') AND pg_get_userbyid(c.relowner) = current_user
 AND    n.nspname NOT IN ('pg_catalog', 'information_schema', 'pg_toast');
@@ -23,7 +23,7 @@ SELECT table_name, obj_description(table_oid, 'pg_class')::varchar AS comments
 FROM   oracle.user_tables;
 
 CREATE VIEW oracle.user_tab_columns AS
-SELECT t.table_name, upper(a.attname)::varchar AS column_name, a.attnum::integer AS column_id,
+SELECT t.table_name, a.attname::varchar AS column_name, a.attnum::integer AS column_id,
        CASE ty.typname WHEN 'varchar' THEN 'VARCHAR2' WHEN 'text' THEN 'VARCHAR2' WHEN 'bpchar' THEN 'CHAR'
             WHEN 'numeric' THEN 'NUMBER' WHEN 'int2' THEN 'NUMBER' WHEN 'int4' THEN 'NUMBER' WHEN 'int8' THEN 'NUMBER'
             WHEN 'date' THEN 'DATE' WHEN 'timestamp' THEN 'DATE' ELSE upper(ty.typname) END::varchar AS data_type,
@@ -40,7 +40,7 @@ FROM   oracle.user_tables t
        JOIN pg_type ty ON ty.oid = a.atttypid;
 
 CREATE VIEW oracle.user_col_comments AS
-SELECT t.table_name, upper(a.attname)::varchar AS column_name,
+SELECT t.table_name, a.attname::varchar AS column_name,
        col_description(t.table_oid, a.attnum)::varchar AS comments
 FROM   oracle.user_tables t
        JOIN pg_attribute a ON a.attrelid = t.table_oid AND a.attnum > 0 AND NOT a.attisdropped;

@@ -13,24 +13,24 @@ Public Class TableListTests
     <Fact>
     Public Sub ListsTablesSavesEditedCommentAndOpensColumnList()
         Using list = Shown(New frmTableCommentEditor)
-            Assert.Equal("品目", CommentOf(list, "ZV_ITEMS"))
-            Assert.Equal("", CommentOf(list, "ZV_PLAIN"))
+            Assert.Equal("品目", CommentOf(list, "zv_items"))
+            Assert.Equal("", CommentOf(list, "zv_plain"))
 
-            Assert.Empty(ModalsDuring(Sub() EditCell(list.DataGridView1, RowOf(list.DataGridView1, 0, "ZV_PLAIN"), 1, "Bob's list")))
+            Assert.Empty(ModalsDuring(Sub() EditCell(list.DataGridView1, RowOf(list.DataGridView1, 0, "zv_plain"), 1, "Bob's list")))
             Using reread = Shown(New frmTableCommentEditor)
-                Assert.Equal("Bob's list", CommentOf(reread, "ZV_PLAIN"))
+                Assert.Equal("Bob's list", CommentOf(reread, "zv_plain"))
             End Using
 
             Dim status As String = Nothing
-            Dim row = RowOf(list.DataGridView1, 0, "ZV_ITEMS")
+            Dim row = RowOf(list.DataGridView1, 0, "zv_items")
             list.DataGridView1.CurrentCell = list.DataGridView1.Rows(row).Cells(0)
             Dim opened = ModalsDuring(Sub() Raise(list.DataGridView1, "OnCellDoubleClick", New DataGridViewCellEventArgs(0, row)),
                                       Sub(f) status = DirectCast(f, frmFiledCommentEditor).lblTableName.Text)
 
             Assert.Equal({"フィールド一覧"}, opened)
-            Assert.Equal("ZV_ITEMS", f_strTableName)
+            Assert.Equal("zv_items", f_strTableName)
             Assert.Equal("品目", f_strTableComment)
-            Assert.Equal("DEMO @ LOCALHOST ( ZV_ITEMS : 品目 )", status)
+            Assert.Equal("DEMO @ LOCALHOST ( zv_items : 品目 )", status)
         End Using
     End Sub
 
@@ -38,7 +38,7 @@ Public Class TableListTests
     Public Sub FailedSaveShowsMessage()
         Using list = Shown(New frmTableCommentEditor)
             Ddl("DROP TABLE zv_plain")
-            Dim messages = ModalsDuring(Sub() EditCell(list.DataGridView1, RowOf(list.DataGridView1, 0, "ZV_PLAIN"), 1, "gone"))
+            Dim messages = ModalsDuring(Sub() EditCell(list.DataGridView1, RowOf(list.DataGridView1, 0, "zv_plain"), 1, "gone"))
 
             Assert.Equal({"Comment Editor for Oracle"}, messages)
         End Using
