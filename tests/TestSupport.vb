@@ -57,11 +57,10 @@ Module TestSupport
     End Function
 
     ''' <summary>
-    ''' Clicks a cell as a user would, then types text into it and ends the edit.
+    ''' Moves to a cell, then types text into it and ends the edit.
     ''' </summary>
     Public Sub EditCell(grid As DataGridView, row As Integer, column As Integer, text As String)
         grid.CurrentCell = grid.Rows(row).Cells(column)
-        Raise(grid, "OnCellClick", New DataGridViewCellEventArgs(column, row))
         grid.BeginEdit(True)
         grid.EditingControl.Text = text
         grid.EndEdit()
