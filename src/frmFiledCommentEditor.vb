@@ -151,7 +151,7 @@ Public Class frmFiledCommentEditor
 
             If f_objOdbcConnector.gfnc_blnBeginTransaction() Then
                 l_sql = Me.mfnc_sqlCommentEdit()
-                l_blnRet = f_objOdbcConnector.gnfc_blnExecute(l_sql)
+                l_blnRet = f_objOdbcConnector.gfnc_blnExecute(l_sql)
             End If
             ' Runs even when the transaction could not begin, and then passes False; failing to
             ' end it makes the save count as failed.

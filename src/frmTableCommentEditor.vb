@@ -108,7 +108,7 @@ Public Class frmTableCommentEditor
         Try
 
             If f_objOdbcConnector.gfnc_blnBeginTransaction() Then
-                l_blnRet = f_objOdbcConnector.gnfc_blnExecute(Me.mfnc_sqlCommentEdit())
+                l_blnRet = f_objOdbcConnector.gfnc_blnExecute(Me.mfnc_sqlCommentEdit())
             End If
             ' Failing to end the transaction makes the save count as failed.
             If Not f_objOdbcConnector.gfnc_blnEndTransaction(l_blnRet) Then

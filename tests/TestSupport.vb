@@ -13,7 +13,7 @@ Module TestSupport
     Public Sub Ddl(ParamArray statements() As String)
         Dim db As New OdbcController(ConnectString, True)
         For Each statement In statements
-            Assert.True(db.gnfc_blnExecute(statement), statement)
+            Assert.True(db.gfnc_blnExecute(statement), statement)
         Next
     End Sub
 

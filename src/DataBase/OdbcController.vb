@@ -46,7 +46,7 @@ Namespace DataBase
             End Try
         End Function
 
-        Public Function gnfc_blnExecute(ByVal strSql As String) As Boolean
+        Public Function gfnc_blnExecute(ByVal strSql As String) As Boolean
             Try
                 Using l_objCommand As New OdbcCommand(strSql, m_objConnection, m_objTransaction)
                     l_objCommand.ExecuteNonQuery()
