@@ -31,7 +31,7 @@ Public Class frmFiledCommentEditor
 
         lblTableName.Text = l_strDisp
 
-        If Not mfnc_blnGetTables() Then
+        If Not mfnc_blnGetFields() Then
             MsgBox("フィールド一覧の取得に失敗しました。", MsgBoxStyle.Critical, fcst_strProgramName)
         End If
 
@@ -39,9 +39,9 @@ Public Class frmFiledCommentEditor
 
     End Sub
 
-    Private Function mfnc_blnGetTables() As Boolean
+    Private Function mfnc_blnGetFields() As Boolean
 
-        mfnc_blnGetTables = False
+        mfnc_blnGetFields = False
 
         Try
             ' Unbinding first makes the grid rebuild its columns from the new result.
@@ -64,7 +64,7 @@ Public Class frmFiledCommentEditor
             DataGridView1.Columns(2).ReadOnly = True
 
             ' Any exception leaves the result False and the grid possibly empty.
-            mfnc_blnGetTables = True
+            mfnc_blnGetFields = True
         Catch ex As Exception
             ' nothing
         End Try
@@ -125,7 +125,7 @@ Public Class frmFiledCommentEditor
                     If mfnc_blnCommentEdit() Then
 
                         ' Reloading shows the comment as stored; a failed reload is ignored.
-                        If Not Me.mfnc_blnGetTables() Then
+                        If Not Me.mfnc_blnGetFields() Then
                             ' nop
                         End If
 
