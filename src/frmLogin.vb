@@ -16,7 +16,7 @@ Public Class frmLogin
     Private Sub cmdLogin_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdLogin.Click
 
         'Proc - Dsp --------------------------------------------------------------------------------------------------------
-        Dim strConnectString As String = "DRIVER={Microsoft ODBC for Oracle};SERVER=[DBN];UID=[UID];PWD=[PWD];"
+        Dim strConnectString As String = fcst_strConnectString
         Dim strError As String = ""
 
         'UID, PWD, DBN from user over-write at strConnectString
@@ -50,7 +50,7 @@ Public Class frmLogin
 
         Else
             strError = "データベースへの接続に失敗しました。" & ControlChars.NewLine & "指定した接続情報を確認してください"
-            MsgBox(strError, MsgBoxStyle.Exclamation, "Comment Editor for Oracle")
+            MsgBox(strError, MsgBoxStyle.Exclamation, fcst_strProgramName)
         End If
 
     End Sub
