@@ -23,7 +23,7 @@ Public Class frmFiledCommentEditor
         m_blnLoad = True
         ' With no table comment the label reads "conn ( EMP )", otherwise "conn ( EMP : Employees
         ' )".
-        If CStr(f_strTableComment).Trim.Length = 0 Then
+        If f_strTableComment.Trim.Length = 0 Then
             l_strDisp = l_strDisp & " ( " & f_strTableName & " )"
         Else
             l_strDisp = l_strDisp & " ( " & f_strTableName & " : " & f_strTableComment & " )"
@@ -120,8 +120,6 @@ Public Class frmFiledCommentEditor
                 ' Unchanged text triggers no database write.
                 If m_strBeforeComment <> DataGridView1.Rows(DataGridView1.CurrentCell.RowIndex).Cells(3).Value.ToString Then
 
-                    Dim l_strMsg As String = ""
-
                     If mfnc_blnCommentEdit() Then
 
                         ' Reloading shows the comment as stored; a failed reload is ignored.
@@ -130,8 +128,7 @@ Public Class frmFiledCommentEditor
                         End If
 
                     Else
-                        l_strMsg = "コメントの付加に失敗しました。"
-                        MsgBox(l_strMsg, MsgBoxStyle.Critical, fcst_strProgramName)
+                        MsgBox("コメントの付加に失敗しました。", MsgBoxStyle.Critical, fcst_strProgramName)
                     End If
 
                 End If
@@ -143,15 +140,11 @@ Public Class frmFiledCommentEditor
     Private Function mfnc_blnCommentEdit() As Boolean
 
         Dim l_blnRet As Boolean = False
-        mfnc_blnCommentEdit = False
-
-        Dim l_sql As String = ""
 
         Try
 
             If f_objOdbcConnector.gfnc_blnBeginTransaction() Then
-                l_sql = Me.mfnc_sqlCommentEdit()
-                l_blnRet = f_objOdbcConnector.gfnc_blnExecute(l_sql)
+                l_blnRet = f_objOdbcConnector.gfnc_blnExecute(Me.mfnc_sqlCommentEdit())
             End If
             ' Runs even when the transaction could not begin, and then passes False; failing to
             ' end it makes the save count as failed.

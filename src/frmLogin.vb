@@ -17,7 +17,6 @@ Public Class frmLogin
 
         'Proc - Dsp --------------------------------------------------------------------------------------------------------
         Dim strConnectString As String = fcst_strConnectString
-        Dim strError As String = ""
 
         'UID, PWD, DBN from user over-write at strConnectString
         strConnectString = strConnectString.Replace("[UID]", Me.txtUID.Text.Trim)
@@ -49,8 +48,7 @@ Public Class frmLogin
             Me.Close()
 
         Else
-            strError = "データベースへの接続に失敗しました。" & ControlChars.NewLine & "指定した接続情報を確認してください"
-            MsgBox(strError, MsgBoxStyle.Exclamation, fcst_strProgramName)
+            MsgBox("データベースへの接続に失敗しました。" & ControlChars.NewLine & "指定した接続情報を確認してください", MsgBoxStyle.Exclamation, fcst_strProgramName)
         End If
 
     End Sub
