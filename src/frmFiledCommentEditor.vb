@@ -21,8 +21,8 @@ Public Class frmFiledCommentEditor
         Dim l_strDisp As String = f_strViewConnectString
 
         m_blnLoad = True
-        ' With no table comment the label reads "conn ( EMP )", otherwise "conn ( EMP : Employees
-        ' )".
+        ' With no table comment the label reads "conn ( EMP )", otherwise
+        ' "conn ( EMP : Employees )".
         If f_strTableComment.Trim.Length = 0 Then
             l_strDisp = l_strDisp & " ( " & f_strTableName & " )"
         Else
